@@ -309,7 +309,7 @@ Public Class Form1
         s_currentDir = F_RootDirPath
         ' The name holds month_day_year_hour-minute-second, unpadded, from the time the button is
         ' pressed.
-        s_ExportPath = "C:\LC_LangExport_" & DateTime.Today.Month & "_" & DateTime.Today.Day & "_" & DateTime.Today.Year & "_" & DateAndTime.TimeOfDay.Hour & "-" & DateAndTime.TimeOfDay.Minute & "-" & DateAndTime.TimeOfDay.Second
+        s_ExportPath = ConfigurationManager.AppSettings("ExportRoot") & "LC_LangExport_" & DateTime.Today.Month & "_" & DateTime.Today.Day & "_" & DateTime.Today.Year & "_" & DateAndTime.TimeOfDay.Hour & "-" & DateAndTime.TimeOfDay.Minute & "-" & DateAndTime.TimeOfDay.Second
         Try
             q = MsgBox("Export Help Files to directory " & s_ExportPath & "?", MsgBoxStyle.YesNo, "Export Help")
             If q = MsgBoxResult.Yes Then
