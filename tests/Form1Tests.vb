@@ -53,6 +53,13 @@ Public Class Form1Tests
         Return list.Items.Cast(Of String).ToArray()
     End Function
 
+    ' The lists hold the English and translated lines of the chosen file, and the heading names the language.
+    Private Shared Sub AssertShowsChosenPair(ByVal f As Form1)
+        Assert.Equal(Lines("English", f.langFileCombo.Text), Items(f.EngItemsList))
+        Assert.Equal(Lines(f.langCombo.Text, f.langFileCombo.Text), Items(f.LangItemsList))
+        Assert.Equal("Edit " & f.langCombo.Text & " Conversion Here:", f.langConvertHeadLabel.Text)
+    End Sub
+
     <Fact>
     Public Sub StartListsEveryLanguageButEnglishAndEveryEnglishFileAndLoadsTheFirstPair()
         Dim f = Start(NewTree("English", "Norwegian", "Portuguese"))
@@ -60,9 +67,7 @@ Public Class Form1Tests
         Assert.Equal({"a.txt", "b.txt"}, f.langFileCombo.Items.Cast(Of String).OrderBy(Function(s) s))
         Assert.Equal(0, f.langCombo.SelectedIndex)
         Assert.Equal(0, f.langFileCombo.SelectedIndex)
-        Assert.Equal(Lines("English", f.langFileCombo.Text), Items(f.EngItemsList))
-        Assert.Equal(Lines(f.langCombo.Text, f.langFileCombo.Text), Items(f.LangItemsList))
-        Assert.Equal("Edit " & f.langCombo.Text & " Conversion Here:", f.langConvertHeadLabel.Text)
+        AssertShowsChosenPair(f)
         Assert.Empty(Boxes)
     End Sub
 
@@ -99,12 +104,10 @@ Public Class Form1Tests
         Dim f = Start(NewTree("English", "Norwegian", "Portuguese"))
         f.EngItemsList.SelectedIndex = 0
         f.langCombo.SelectedIndex = 1
-        Assert.Equal("Edit " & f.langCombo.Text & " Conversion Here:", f.langConvertHeadLabel.Text)
-        Assert.Equal(Lines(f.langCombo.Text, f.langFileCombo.Text), Items(f.LangItemsList))
+        AssertShowsChosenPair(f)
         Assert.Equal("", f.langTxt.Text)
         f.langFileCombo.SelectedIndex = 1
-        Assert.Equal(Lines("English", f.langFileCombo.Text), Items(f.EngItemsList))
-        Assert.Equal(Lines(f.langCombo.Text, f.langFileCombo.Text), Items(f.LangItemsList))
+        AssertShowsChosenPair(f)
         Assert.Empty(Boxes)
     End Sub
 
