@@ -195,7 +195,6 @@ Public Class Form1
                     F_ComboLoad = True
                     langCombo.SelectedIndex = F_CurLangIndex
                     MsgBox(F_CurLangEditing & " has been edited, Please save before continuing!")
-                    F_TxtEdit = False
                     F_ComboLoad = False
                     Exit Sub
                 Else
@@ -237,7 +236,6 @@ Public Class Form1
                     ' The flag stops the SelectedIndex reset below from re-entering this handler.
                     langFileCombo.SelectedIndex = F_CurLangFileIndex
                     MsgBox(F_CurFileEditing & " has been edited, Please save before continuing!")
-                    F_TxtEdit = False
                     F_ComboLoad = False
                     Exit Sub
                 Else

@@ -119,10 +119,15 @@ Public Class Form1Tests
         f.langCombo.SelectedIndex = 1
         Assert.Equal(0, f.langCombo.SelectedIndex)
         Assert.Single(Boxes)
+        ' Trying again without saving is refused again.
+        f.langCombo.SelectedIndex = 1
+        Assert.Equal(0, f.langCombo.SelectedIndex)
         f.langTxt.Text = "edited again"
         f.langFileCombo.SelectedIndex = 1
         Assert.Equal(0, f.langFileCombo.SelectedIndex)
-        Assert.Equal(2, Boxes.Count)
+        f.langFileCombo.SelectedIndex = 1
+        Assert.Equal(0, f.langFileCombo.SelectedIndex)
+        Assert.Equal(4, Boxes.Count)
         Assert.Equal("edited again", f.LangItemsList.Items(0))
     End Sub
 
