@@ -127,6 +127,7 @@ Public Class Form1
                 srLang.Close()
                 srLang = Nothing
             End If
+            LangItemsList.Items.Clear()
             MsgBox("Error during access during readLangFile.  Please contact factory")
         End Try
 

@@ -101,7 +101,8 @@ Public Class Form1Tests
 
     <Fact>
     Public Sub SwitchingLanguageOrFileLoadsItsLines()
-        Dim f = Start(NewTree("English", "Norwegian", "Portuguese"))
+        Dim root = NewTree("English", "Norwegian", "Portuguese")
+        Dim f = Start(root)
         f.EngItemsList.SelectedIndex = 0
         f.langCombo.SelectedIndex = 1
         AssertShowsChosenPair(f)
@@ -109,6 +110,14 @@ Public Class Form1Tests
         f.langFileCombo.SelectedIndex = 1
         AssertShowsChosenPair(f)
         Assert.Empty(Boxes)
+        ' A missing translation file shows its error and keeps no other file's lines for Save to write there.
+        Dim missing = Path.Combine(root, f.langCombo.Items(0), f.langFileCombo.Text)
+        File.Delete(missing)
+        f.langCombo.SelectedIndex = 0
+        Assert.Single(Boxes)
+        Assert.Empty(f.LangItemsList.Items)
+        f.SaveBtn.PerformClick()
+        Assert.False(File.Exists(missing))
     End Sub
 
     <Fact>
