@@ -159,7 +159,7 @@ Public Class Form1
                 w.Close()
                 w = Nothing
             End If
-            MsgBox("Error during writeLangFile.  Please contact factory")
+            Throw
         End Try
 
     End Sub
@@ -326,6 +326,7 @@ Public Class Form1
                 MsgBox("Export Complete")
             End If
         Catch ex As Exception
+            exportFileLab.Visible = False
             bgPan.Enabled = True
             MsgBox("Error during exportBtn_Click.  Please contact factory")
         End Try
@@ -363,7 +364,7 @@ Public Class Form1
             File.Delete(strDest & "\ZENRIVEX Langauge Converter.exe")
         Catch ex As Exception
             Me.Cursor = Cursors.Arrow
-            MsgBox("Error during CopyDirectory.  Please contact factory")
+            Throw
         End Try
     End Sub
 
