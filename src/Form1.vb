@@ -334,14 +334,14 @@ Public Class Form1
 
     Public Sub CopyDirectory(ByVal strSrc As String, ByVal strDest As String)
         Dim diDirInfo As New DirectoryInfo(strSrc)
-        Dim fsfsFileSysInfo As FileSystemInfo
+        Dim fsFileSysInfo As FileSystemInfo
         Dim s_fileName As String
         Try
             If Not Directory.Exists(strDest) Then
                 Directory.CreateDirectory(strDest)
             End If
-            For Each fsfsFileSysInfo In diDirInfo.GetFileSystemInfos
-                s_fileName = Path.Combine(strDest, fsfsFileSysInfo.Name)
+            For Each fsFileSysInfo In diDirInfo.GetFileSystemInfos
+                s_fileName = Path.Combine(strDest, fsFileSysInfo.Name)
                 exportFileLab.Text = "Please Wait... Exporting File " & s_fileName
                 Application.DoEvents()
                 ' Checked on the destination name, so executables are skipped at every folder
@@ -349,14 +349,14 @@ Public Class Form1
                 If Path.GetExtension(s_fileName) = ".exe" Then
                     Continue For
                 End If
-                If TypeOf fsfsFileSysInfo Is FileInfo Then
+                If TypeOf fsFileSysInfo Is FileInfo Then
 
-                    File.Copy(fsfsFileSysInfo.FullName, s_fileName, True)
+                    File.Copy(fsFileSysInfo.FullName, s_fileName, True)
                 Else
 
                     ' Recursion copies nested folders. Each level also runs the File.Delete below,
                     ' which does not throw when the file is absent.
-                    CopyDirectory(fsfsFileSysInfo.FullName, s_fileName)
+                    CopyDirectory(fsFileSysInfo.FullName, s_fileName)
                 End If
 
             Next
