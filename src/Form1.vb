@@ -3,7 +3,7 @@ Imports System.IO
 Public Class Form1
 
     Private F_RootDirPath As String 'Path to root language directory
-    Private F_rootDirFileNames() As String  'Files in root language directory
+    Private F_RootDirFolderNames() As String  'Folders in root language directory
     Private F_EngPath As String 'Path to English dirctory
     Private F_EngDirFileNames() As String   'Files in english directory
     Private F_LangPath As String    'Path to language directory
@@ -19,31 +19,31 @@ Public Class Form1
 
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim s_filename As String
-        Dim s_filename2 As String
+        Dim s_folderName As String
+        Dim s_fileName As String
         Try
             'Center Form
             Me.Left = (Screen.PrimaryScreen.WorkingArea.Width - Me.Width) / 2
             Me.Top = (Screen.PrimaryScreen.WorkingArea.Height - Me.Height) / 2
 
             F_RootDirPath = Directory.GetCurrentDirectory
-            F_rootDirFileNames = Directory.GetDirectories(F_RootDirPath)
+            F_RootDirFolderNames = Directory.GetDirectories(F_RootDirPath)
             ' Raised before any SelectedIndex is set so the combo handlers skip their own reload;
             ' this method reads both files itself below.
             F_ComboLoad = True
             langFileCombo.BeginUpdate()
             langCombo.BeginUpdate()
-            For Each s_filename In F_rootDirFileNames
+            For Each s_folderName In F_RootDirFolderNames
                 ' The English folder is the reference and never appears as a target language.
-                If (Path.GetFileName(s_filename) = "English") Then
-                    F_EngPath = s_filename & "\"
+                If (Path.GetFileName(s_folderName) = "English") Then
+                    F_EngPath = s_folderName & "\"
                 Else
-                    langCombo.Items.Add(Path.GetFileName(s_filename))
+                    langCombo.Items.Add(Path.GetFileName(s_folderName))
                 End If
             Next
             F_EngDirFileNames = Directory.GetFiles(F_EngPath)
-            For Each s_filename2 In F_EngDirFileNames
-                langFileCombo.Items.Add(Path.GetFileName(s_filename2))
+            For Each s_fileName In F_EngDirFileNames
+                langFileCombo.Items.Add(Path.GetFileName(s_fileName))
             Next
             ' Needs at least one file in the English folder and one other language folder,
             ' otherwise this throws and the catch shows the error.
