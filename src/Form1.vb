@@ -75,16 +75,16 @@ Public Class Form1
     End Sub
 
     Private Sub readEngFile(ByVal filename As String)
-        Dim srLang As StreamReader = Nothing
+        Dim srEng As StreamReader = Nothing
         Dim s As String
         Dim arr() As String
         Dim i As Integer
 
         Try
 
-            srLang = New StreamReader(filename)
-            s = srLang.ReadToEnd()
-            srLang.Close()
+            srEng = New StreamReader(filename)
+            s = srEng.ReadToEnd()
+            srEng.Close()
             ' Split gets only the first character of NewLine, the carriage return, so every piece
             ' after the first keeps a leading line feed until Trim removes it. The list index of
             ' each line is its line number in the file.
@@ -94,9 +94,9 @@ Public Class Form1
                 EngItemsList.Items.Add(arr(i).Trim)
             Next
         Catch ex As Exception
-            If Not (srLang Is Nothing) Then
-                srLang.Close()
-                srLang = Nothing
+            If Not (srEng Is Nothing) Then
+                srEng.Close()
+                srEng = Nothing
             End If
             MsgBox("Error during access during readEngFile.  Please contact factory")
         End Try
