@@ -301,11 +301,9 @@ Public Class Form1
     End Sub
 
     Private Sub exportBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles exportBtn.Click
-        Dim s_currentDir As String
         Dim s_ExportPath As String
         Dim q As Integer
 
-        s_currentDir = F_RootDirPath
         ' The name holds month_day_year_hour-minute-second, unpadded, from the time the button is
         ' pressed.
         s_ExportPath = ConfigurationManager.AppSettings("ExportRoot") & "LC_LangExport_" & DateTime.Today.Month & "_" & DateTime.Today.Day & "_" & DateTime.Today.Year & "_" & DateAndTime.TimeOfDay.Hour & "-" & DateAndTime.TimeOfDay.Minute & "-" & DateAndTime.TimeOfDay.Second
@@ -319,7 +317,7 @@ Public Class Form1
                 exportFileLab.Visible = True
                 Application.DoEvents()
                 ' The source is the working directory, which holds every language folder.
-                CopyDirectory(s_currentDir, s_ExportPath)
+                CopyDirectory(F_RootDirPath, s_ExportPath)
                 exportFileLab.Visible = False
                 Application.DoEvents()
                 bgPan.Enabled = True
